@@ -1,0 +1,166 @@
+Imports System.IO
+
+Public Class Form1
+    Dim strPAT As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
+    Dim webalf() As Byte = {0, 36, 73, 109, 146, 182, 219, 255}
+    Dim inf() As String
+
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim str As String = ""
+        Label1.Visible = False
+        Dim strTXT As String = strPAT & "\rgb2pal.txt"
+        If File.Exists(strTXT) = False Then Exit Sub
+        Try
+            Dim sr As New StreamReader(strTXT, System.Text.Encoding.GetEncoding("Shift_JIS"))
+            str = sr.ReadToEnd()
+            sr.Close()
+        Catch ex As Exception
+        End Try
+        inf = Split(str, vbCrLf)
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCRE.Click
+        Label1.Visible = False
+        ' Lets the hidden label repaint before the long work starts.
+        My.Application.DoEvents()
+        Dim str As String
+        If CheckBox1.Checked = True Then
+            str = rgb2txt()
+        Else
+            str = palette2img()
+        End If
+        If chkCLIP.Checked = True Then
+            If chkHEX.Checked = True Then
+                str = Replace(str, " ", "")
+                str = Replace(str, vbCrLf, "")
+            End If
+            Clipboard.SetText(str)
+        End If
+        Label1.Visible = True
+    End Sub
+
+    Private Function rgb2txt() As String
+        Dim a, b, c As String
+
+        a = TextBox1.Text
+        a = Replace(a, vbCrLf, " ")
+        a = Replace(a, " ", "")
+        b = ""
+        ' Regroups the digits into three-character codes with 16 codes per line, so input line
+        ' breaks are ignored.
+        For i As Integer = 1 To Len(a)
+            b = b & Mid(a, i, 1)
+            If i Mod 3 = 0 Then b = b & " "
+            If i Mod 48 = 0 Then b = b & vbCrLf
+        Next
+        c = ""
+        For Each aa As String In Split(b, vbCrLf)
+            If aa <> "" Then
+                For Each bb As String In Split(aa, " ")
+                    If bb <> "" Then
+                        ' An unmatched code returns "0000", whose text from the fifth character on
+                        ' is empty, so only the separator is added.
+                        c = c & Mid(RGB2Num(bb), 5) & " "
+                    End If
+                Next
+                c = c & vbCrLf
+            End If
+        Next
+        TxtOut(strPAT & "\pal2img'.txt", c)
+        Return c
+    End Function
+
+    Private Function palette2img() As String
+        Dim a, b As System.Drawing.Bitmap
+        Dim cnt As Integer
+        Dim c As Color
+        Dim pn, py, px As Integer
+        Dim pal As System.Drawing.Imaging.ColorPalette
+
+
+        Dim d, e, g As String
+        d = TextBox1.Text
+        d = Replace(d, vbCrLf, " ")
+        d = Replace(d, " ", "")
+        e = ""
+        For i As Integer = 1 To Len(d)
+            e = e & Mid(d, i, 1)
+            If i Mod 4 = 0 Then e = e & " "
+            If i Mod 64 = 0 Then e = e & vbCrLf
+        Next
+        ' One swatch row holds 16 codes of 4 characters, so 64 characters make a row; 70
+        ' characters give 2 rows.
+        pn = Len(d) \ 64
+        If Len(d) Mod 64 > 0 Then pn = pn + 1
+        ' The bitmap is 16 swatches of 8 pixels across, which is 128, and 8 pixels high per row.
+        a = New System.Drawing.Bitmap(128, (pn * 8))
+        b = New Bitmap(16, pn, System.Drawing.Imaging.PixelFormat.Format8bppIndexed)
+        pal = b.Palette
+        g = ""
+        py = 0
+        For Each aa As String In Split(e, vbCrLf)
+            If aa <> "" Then
+                px = 0
+                For Each bb As String In Split(aa, " ")
+                    If bb <> "" Then
+                        d = Num2RGB(bb)
+                        g = g & Mid(d, 1, 3) & " "
+                        ' Each digit of the three-digit code indexes webalf, so only digits 0 to 7
+                        ' are valid; "707" gives (255, 0, 255). An unmatched code falls back to
+                        ' "000", which is black.
+                        c = Color.FromArgb(webalf(CInt(Mid(d, 1, 1))), webalf(CInt(Mid(d, 2, 1))), webalf(CInt(Mid(d, 3, 1))))
+                        ' A 7-pixel swatch on an 8-pixel step leaves a 1-pixel gap between
+                        ' swatches.
+                        SetPixel(a, c, px, py, 7)
+                        ' The indexed palette has 256 entries, so codes past the 256th are drawn
+                        ' but not stored.
+                        If cnt < 256 Then
+                            pal.Entries(cnt) = c
+                        End If
+                        px = px + 8
+                        cnt = cnt + 1
+                    End If
+                Next
+                g = g & vbCrLf
+                py = py + 8
+            End If
+        Next
+        b.Palette = pal
+        b.Save(strPAT & "\pal2img.png", Imaging.ImageFormat.Png)
+        a.Save(strPAT & "\pal2img.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+        TxtOut(strPAT & "\pal2img.txt", g)
+        Return g
+    End Function
+
+    Private Sub SetPixel(ByRef bmp As System.Drawing.Bitmap, ByVal colwrk As System.Drawing.Color, ByVal intX As Integer, ByVal intY As Integer, ByVal intS As Integer)
+        For x = 0 To intS - 1
+            For y = 0 To intS - 1
+                bmp.SetPixel((intX + x), (intY + y), colwrk)
+            Next
+        Next
+    End Sub
+
+    Private Sub TxtOut(ByVal strFLE As String, ByVal strTXT As String)
+        Try
+            Dim sw As New StreamWriter(strFLE, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
+            sw.Write(strTXT)
+            sw.Close()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Function Num2RGB(ByVal Num As String) As String
+        For i As Integer = 0 To UBound(inf) - 1
+            ' Each lookup line holds the colour code in characters 1 to 3 and the palette code in
+            ' characters 5 to 8.
+            If Mid(inf(i), 5, 4) = Num Then Return inf(i)
+        Next
+        Return "000"
+    End Function
+    Private Function RGB2Num(ByVal Num As String) As String
+        For i As Integer = 0 To UBound(inf) - 1
+            If Mid(inf(i), 1, 3) = Num Then Return inf(i)
+        Next
+        Return "0000"
+    End Function
+End Class
