@@ -44,6 +44,7 @@ Public Class Form1
 
         a = TextBox1.Text
         a = Replace(a, vbCrLf, " ")
+        a = Replace(a, vbLf, " ")
         a = Replace(a, " ", "")
         b = ""
         ' Regroups the digits into three-character codes with 16 codes per line, so input line
@@ -81,6 +82,7 @@ Public Class Form1
         Dim d, e, g As String
         d = TextBox1.Text
         d = Replace(d, vbCrLf, " ")
+        d = Replace(d, vbLf, " ")
         d = Replace(d, " ", "")
         e = ""
         For i As Integer = 1 To Len(d)
@@ -126,8 +128,8 @@ Public Class Form1
             End If
         Next
         b.Palette = pal
-        b.Save(strPAT & "\pal2img.png", Imaging.ImageFormat.Png)
-        a.Save(strPAT & "\pal2img.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+        b.Save(Path.Combine(strPAT, "pal2img.png"), Imaging.ImageFormat.Png)
+        a.Save(Path.Combine(strPAT, "pal2img.bmp"), System.Drawing.Imaging.ImageFormat.Bmp)
         TxtOut(strPAT & "\pal2img.txt", g)
         Return g
     End Function
