@@ -3,7 +3,7 @@ Imports System.IO
 Public Class Form1
     Dim strPAT As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
     Dim webalf() As Byte = {0, 36, 73, 109, 146, 182, 219, 255}
-    Dim inf() As String
+    Dim inf() As String = {}
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim str As String = ""
@@ -34,7 +34,7 @@ Public Class Form1
                 str = Replace(str, " ", "")
                 str = Replace(str, vbCrLf, "")
             End If
-            Clipboard.SetText(str)
+            If str = "" Then Clipboard.Clear() Else Clipboard.SetText(str)
         End If
         Label1.Visible = True
     End Sub
@@ -94,6 +94,7 @@ Public Class Form1
         ' characters give 2 rows.
         pn = Len(d) \ 64
         If Len(d) Mod 64 > 0 Then pn = pn + 1
+        If pn = 0 Then Return ""
         ' The bitmap is 16 swatches of 8 pixels across, which is 128, and 8 pixels high per row.
         a = New System.Drawing.Bitmap(128, (pn * 8))
         b = New Bitmap(16, pn, System.Drawing.Imaging.PixelFormat.Format8bppIndexed)
@@ -130,6 +131,8 @@ Public Class Form1
         b.Palette = pal
         b.Save(Path.Combine(strPAT, "pal2img.png"), Imaging.ImageFormat.Png)
         a.Save(Path.Combine(strPAT, "pal2img.bmp"), System.Drawing.Imaging.ImageFormat.Bmp)
+        a.Dispose()
+        b.Dispose()
         TxtOut(strPAT & "\pal2img.txt", g)
         Return g
     End Function
@@ -152,7 +155,7 @@ Public Class Form1
     End Sub
 
     Private Function Num2RGB(ByVal Num As String) As String
-        For i As Integer = 0 To UBound(inf) - 1
+        For i As Integer = 0 To UBound(inf)
             ' Each lookup line holds the colour code in characters 1 to 3 and the palette code in
             ' characters 5 to 8.
             If Mid(inf(i), 5, 4) = Num Then Return inf(i)
@@ -160,7 +163,7 @@ Public Class Form1
         Return "000"
     End Function
     Private Function RGB2Num(ByVal Num As String) As String
-        For i As Integer = 0 To UBound(inf) - 1
+        For i As Integer = 0 To UBound(inf)
             If Mid(inf(i), 1, 3) = Num Then Return inf(i)
         Next
         Return "0000"

@@ -26,6 +26,16 @@ Public Class Form1Tests
         Dim expected As String = "0E0E 0000 0EEE  0002 " & vbCrLf
         Assert.Equal(expected, File.ReadAllText(Path.Combine(Dir, "pal2img'.txt")))
         Assert.Equal(expected, clip)
+        ' Empty input writes an empty file and clears the clipboard.
+        Assert.Equal("", Create("", True, False))
+        Assert.Equal("", File.ReadAllText(Path.Combine(Dir, "pal2img'.txt")))
+        ' Without rgb2pal.txt every code is unmatched.
+        File.Move(Path.Combine(Dir, "rgb2pal.txt"), Path.Combine(Dir, "rgb2pal.bak"))
+        Try
+            Assert.Equal(" " & vbCrLf, Create("707", True, False))
+        Finally
+            File.Move(Path.Combine(Dir, "rgb2pal.bak"), Path.Combine(Dir, "rgb2pal.txt"))
+        End Try
     End Sub
 
     <Fact>
@@ -54,6 +64,9 @@ Public Class Form1Tests
                 Assert.Equal(colours(i).ToArgb(), png.Palette.Entries(i).ToArgb())
             Next
         End Using
+        ' Input of spaces alone makes no image.
+        Assert.Equal("", Create("  ", False, True))
+        Assert.False(File.Exists(Path.Combine(Dir, "pal2img.bmp")))
     End Sub
 
     <Fact>
