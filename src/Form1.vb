@@ -19,7 +19,7 @@ Public Class Form1
         inf = Split(str, vbCrLf)
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCRE.Click
+    Private Sub btnCRE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCRE.Click
         Label1.Visible = False
         ' Lets the hidden label repaint before the long work starts.
         My.Application.DoEvents()
