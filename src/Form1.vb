@@ -40,101 +40,101 @@ Public Class Form1
     End Sub
 
     Private Function rgb2txt() As String
-        Dim a, b, c As String
+        Dim digits, grouped, paletteCodes As String
 
-        a = TextBox1.Text
-        a = Replace(a, vbCrLf, " ")
-        a = Replace(a, vbLf, " ")
-        a = Replace(a, " ", "")
-        b = ""
+        digits = TextBox1.Text
+        digits = Replace(digits, vbCrLf, " ")
+        digits = Replace(digits, vbLf, " ")
+        digits = Replace(digits, " ", "")
+        grouped = ""
         ' Regroups the digits into three-character codes with 16 codes per line, so input line
         ' breaks are ignored.
-        For i As Integer = 1 To Len(a)
-            b = b & Mid(a, i, 1)
-            If i Mod 3 = 0 Then b = b & " "
-            If i Mod 48 = 0 Then b = b & vbCrLf
+        For i As Integer = 1 To Len(digits)
+            grouped = grouped & Mid(digits, i, 1)
+            If i Mod 3 = 0 Then grouped = grouped & " "
+            If i Mod 48 = 0 Then grouped = grouped & vbCrLf
         Next
-        c = ""
-        For Each aa As String In Split(b, vbCrLf)
-            If aa <> "" Then
-                For Each bb As String In Split(aa, " ")
-                    If bb <> "" Then
+        paletteCodes = ""
+        For Each line As String In Split(grouped, vbCrLf)
+            If line <> "" Then
+                For Each code As String In Split(line, " ")
+                    If code <> "" Then
                         ' An unmatched code returns "0000", whose text from the fifth character on
                         ' is empty, so only the separator is added.
-                        c = c & Mid(RGB2Num(bb), 5) & " "
+                        paletteCodes = paletteCodes & Mid(RGB2Num(code), 5) & " "
                     End If
                 Next
-                c = c & vbCrLf
+                paletteCodes = paletteCodes & vbCrLf
             End If
         Next
-        TxtOut(strPAT & "\pal2img'.txt", c)
-        Return c
+        TxtOut(strPAT & "\pal2img'.txt", paletteCodes)
+        Return paletteCodes
     End Function
 
     Private Function palette2img() As String
-        Dim a, b As System.Drawing.Bitmap
+        Dim swatches, indexed As System.Drawing.Bitmap
         Dim cnt As Integer
-        Dim c As Color
-        Dim pn, py, px As Integer
+        Dim swatchColour As Color
+        Dim rows, py, px As Integer
         Dim pal As System.Drawing.Imaging.ColorPalette
 
 
-        Dim d, e, g As String
-        d = TextBox1.Text
-        d = Replace(d, vbCrLf, " ")
-        d = Replace(d, vbLf, " ")
-        d = Replace(d, " ", "")
-        e = ""
-        For i As Integer = 1 To Len(d)
-            e = e & Mid(d, i, 1)
-            If i Mod 4 = 0 Then e = e & " "
-            If i Mod 64 = 0 Then e = e & vbCrLf
+        Dim digits, grouped, colourCodes, entry As String
+        digits = TextBox1.Text
+        digits = Replace(digits, vbCrLf, " ")
+        digits = Replace(digits, vbLf, " ")
+        digits = Replace(digits, " ", "")
+        grouped = ""
+        For i As Integer = 1 To Len(digits)
+            grouped = grouped & Mid(digits, i, 1)
+            If i Mod 4 = 0 Then grouped = grouped & " "
+            If i Mod 64 = 0 Then grouped = grouped & vbCrLf
         Next
         ' One swatch row holds 16 codes of 4 characters, so 64 characters make a row; 70
         ' characters give 2 rows.
-        pn = Len(d) \ 64
-        If Len(d) Mod 64 > 0 Then pn = pn + 1
-        If pn = 0 Then Return ""
+        rows = Len(digits) \ 64
+        If Len(digits) Mod 64 > 0 Then rows = rows + 1
+        If rows = 0 Then Return ""
         ' The bitmap is 16 swatches of 8 pixels across, which is 128, and 8 pixels high per row.
-        a = New System.Drawing.Bitmap(128, (pn * 8))
-        b = New Bitmap(16, pn, System.Drawing.Imaging.PixelFormat.Format8bppIndexed)
-        pal = b.Palette
-        g = ""
+        swatches = New System.Drawing.Bitmap(128, (rows * 8))
+        indexed = New Bitmap(16, rows, System.Drawing.Imaging.PixelFormat.Format8bppIndexed)
+        pal = indexed.Palette
+        colourCodes = ""
         py = 0
-        For Each aa As String In Split(e, vbCrLf)
-            If aa <> "" Then
+        For Each line As String In Split(grouped, vbCrLf)
+            If line <> "" Then
                 px = 0
-                For Each bb As String In Split(aa, " ")
-                    If bb <> "" Then
-                        d = Num2RGB(bb)
-                        g = g & Mid(d, 1, 3) & " "
+                For Each code As String In Split(line, " ")
+                    If code <> "" Then
+                        entry = Num2RGB(code)
+                        colourCodes = colourCodes & Mid(entry, 1, 3) & " "
                         ' Each digit of the three-digit code indexes webalf, so only digits 0 to 7
                         ' are valid; "707" gives (255, 0, 255). An unmatched code falls back to
                         ' "000", which is black.
-                        c = Color.FromArgb(webalf(CInt(Mid(d, 1, 1))), webalf(CInt(Mid(d, 2, 1))), webalf(CInt(Mid(d, 3, 1))))
+                        swatchColour = Color.FromArgb(webalf(CInt(Mid(entry, 1, 1))), webalf(CInt(Mid(entry, 2, 1))), webalf(CInt(Mid(entry, 3, 1))))
                         ' A 7-pixel swatch on an 8-pixel step leaves a 1-pixel gap between
                         ' swatches.
-                        SetPixel(a, c, px, py, 7)
+                        SetPixel(swatches, swatchColour, px, py, 7)
                         ' The indexed palette has 256 entries, so codes past the 256th are drawn
                         ' but not stored.
                         If cnt < 256 Then
-                            pal.Entries(cnt) = c
+                            pal.Entries(cnt) = swatchColour
                         End If
                         px = px + 8
                         cnt = cnt + 1
                     End If
                 Next
-                g = g & vbCrLf
+                colourCodes = colourCodes & vbCrLf
                 py = py + 8
             End If
         Next
-        b.Palette = pal
-        b.Save(Path.Combine(strPAT, "pal2img.png"), Imaging.ImageFormat.Png)
-        a.Save(Path.Combine(strPAT, "pal2img.bmp"), System.Drawing.Imaging.ImageFormat.Bmp)
-        a.Dispose()
-        b.Dispose()
-        TxtOut(strPAT & "\pal2img.txt", g)
-        Return g
+        indexed.Palette = pal
+        indexed.Save(Path.Combine(strPAT, "pal2img.png"), Imaging.ImageFormat.Png)
+        swatches.Save(Path.Combine(strPAT, "pal2img.bmp"), System.Drawing.Imaging.ImageFormat.Bmp)
+        swatches.Dispose()
+        indexed.Dispose()
+        TxtOut(strPAT & "\pal2img.txt", colourCodes)
+        Return colourCodes
     End Function
 
     Private Sub SetPixel(ByRef bmp As System.Drawing.Bitmap, ByVal colwrk As System.Drawing.Color, ByVal intX As Integer, ByVal intY As Integer, ByVal intS As Integer)
