@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class Form1
     Dim strPAT As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
-    Dim webalf() As Byte = {0, 36, 73, 109, 146, 182, 219, 255}
+    Dim levels() As Byte = {0, 36, 73, 109, 146, 182, 219, 255}
     Dim inf() As String = {}
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -108,10 +108,10 @@ Public Class Form1
                     If code <> "" Then
                         entry = Num2RGB(code)
                         colourCodes = colourCodes & Mid(entry, 1, 3) & " "
-                        ' Each digit of the three-digit code indexes webalf, so only digits 0 to 7
+                        ' Each digit of the three-digit code indexes levels, so only digits 0 to 7
                         ' are valid; "707" gives (255, 0, 255). An unmatched code falls back to
                         ' "000", which is black.
-                        swatchColour = Color.FromArgb(webalf(CInt(Mid(entry, 1, 1))), webalf(CInt(Mid(entry, 2, 1))), webalf(CInt(Mid(entry, 3, 1))))
+                        swatchColour = Color.FromArgb(levels(CInt(Mid(entry, 1, 1))), levels(CInt(Mid(entry, 2, 1))), levels(CInt(Mid(entry, 3, 1))))
                         ' A 7-pixel swatch on an 8-pixel step leaves a 1-pixel gap between
                         ' swatches.
                         SetPixel(swatches, swatchColour, px, py, 7)
