@@ -3,7 +3,7 @@ Imports System.IO
 Public Class Form1
     Dim strPAT As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
     Dim levels() As Byte = {0, 36, 73, 109, 146, 182, 219, 255}
-    Dim inf() As String = {}
+    Dim tableLines() As String = {}
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim str As String = ""
@@ -16,7 +16,7 @@ Public Class Form1
             sr.Close()
         Catch ex As Exception
         End Try
-        inf = Split(str, vbCrLf)
+        tableLines = Split(str, vbCrLf)
     End Sub
 
     Private Sub btnCRE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCRE.Click
@@ -155,16 +155,16 @@ Public Class Form1
     End Sub
 
     Private Function Num2RGB(ByVal Num As String) As String
-        For i As Integer = 0 To UBound(inf)
+        For i As Integer = 0 To UBound(tableLines)
             ' Each lookup line holds the colour code in characters 1 to 3 and the palette code in
             ' characters 5 to 8.
-            If Mid(inf(i), 5, 4) = Num Then Return inf(i)
+            If Mid(tableLines(i), 5, 4) = Num Then Return tableLines(i)
         Next
         Return "000"
     End Function
     Private Function RGB2Num(ByVal Num As String) As String
-        For i As Integer = 0 To UBound(inf)
-            If Mid(inf(i), 1, 3) = Num Then Return inf(i)
+        For i As Integer = 0 To UBound(tableLines)
+            If Mid(tableLines(i), 1, 3) = Num Then Return tableLines(i)
         Next
         Return "0000"
     End Function
