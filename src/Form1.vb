@@ -162,9 +162,9 @@ Public Class Form1
         Next
         Return "000"
     End Function
-    Private Function RGB2Num(ByVal Num As String) As String
+    Private Function RGB2Num(ByVal RGBCode As String) As String
         For i As Integer = 0 To UBound(tableLines)
-            If Mid(tableLines(i), 1, 3) = Num Then Return tableLines(i)
+            If Mid(tableLines(i), 1, 3) = RGBCode Then Return tableLines(i)
         Next
         Return "0000"
     End Function
