@@ -114,7 +114,7 @@ Public Class Form1
                         swatchColour = Color.FromArgb(levels(CInt(Mid(entry, 1, 1))), levels(CInt(Mid(entry, 2, 1))), levels(CInt(Mid(entry, 3, 1))))
                         ' A 7-pixel swatch on an 8-pixel step leaves a 1-pixel gap between
                         ' swatches.
-                        SetPixel(swatches, swatchColour, px, py, 7)
+                        FillSquare(swatches, swatchColour, px, py, 7)
                         ' The indexed palette has 256 entries, so codes past the 256th are drawn
                         ' but not stored.
                         If cnt < 256 Then
@@ -137,7 +137,7 @@ Public Class Form1
         Return colourCodes
     End Function
 
-    Private Sub SetPixel(ByRef bmp As System.Drawing.Bitmap, ByVal colwrk As System.Drawing.Color, ByVal intX As Integer, ByVal intY As Integer, ByVal intS As Integer)
+    Private Sub FillSquare(ByRef bmp As System.Drawing.Bitmap, ByVal colwrk As System.Drawing.Color, ByVal intX As Integer, ByVal intY As Integer, ByVal intS As Integer)
         For x = 0 To intS - 1
             For y = 0 To intS - 1
                 bmp.SetPixel((intX + x), (intY + y), colwrk)
